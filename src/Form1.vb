@@ -94,7 +94,7 @@ $AppsUsingContextMenus
         ' Any error record discards all results, so the list stays empty even if some packages
         ' were found.
         If ps.Streams.[Error].Count > 0 Then
-            For Each err In ps.Streams.[Error]
+            For Each err As Object In ps.Streams.[Error]
                 MessageBox.Show((err.ToString()))
             Next
         Else
