@@ -1,7 +1,6 @@
 ' Stand-in for the Windows PowerShell hosting API, which Mono lacks: only the members Form1 calls.
 ' Invoke runs the script, or the command pipeline, in a real pwsh found on PATH. Each output line
 ' is one result; each error record is one entry of Streams.Error.
-Imports System.Diagnostics
 Imports System.IO
 Imports System.Text
 
@@ -44,9 +43,10 @@ Public Class PowerShell
     Public Function Invoke() As List(Of String)
         Dim scriptFile = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".ps1")
         File.WriteAllText(scriptFile,
-            "try { & {" & vbLf & pipeline.ToString() & vbLf & "} 2>&1 | ForEach-Object { " &
-            "if ($_ -is [System.Management.Automation.ErrorRecord]) { [Console]::Error.WriteLine(""$_"" -replace '\s+', ' ') } else { ""$_"" } } " &
-            "} catch { [Console]::Error.WriteLine(""$_"" -replace '\s+', ' ') }", New UTF8Encoding(False))
+            "function Write-ErrorLine($record) { [Console]::Error.WriteLine((""$record"" -replace '\s+', ' ')) }" & vbLf &
+            "try { & {" & vbLf & pipeline.ToString() & vbLf & "} 2>&1 | ForEach-Object {" & vbLf &
+            "    if ($_ -is [System.Management.Automation.ErrorRecord]) { Write-ErrorLine $_ } else { ""$_"" }" & vbLf &
+            "} } catch { Write-ErrorLine $_ }", New UTF8Encoding(False))
         Dim start As New ProcessStartInfo("pwsh", "-NoProfile -NonInteractive -File """ & scriptFile & """") With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True,
             .StandardOutputEncoding = Encoding.UTF8, .StandardErrorEncoding = Encoding.UTF8}
