@@ -17,7 +17,8 @@ Module RestorePoint
             parameters("RestorePointType") = restorePointType
             parameters("EventType") = eventType
 
-            processClass.InvokeMethod("CreateRestorePoint", parameters, Nothing)
+            Dim result As ManagementBaseObject = processClass.InvokeMethod("CreateRestorePoint", parameters, Nothing)
+            If CUInt(result("ReturnValue")) <> 0 Then Throw New Exception("ReturnValue " & result("ReturnValue"))
 
             MsgBox(Local_cur_RestorePointCreateSuccess)
         Catch ex As Exception

@@ -1,6 +1,7 @@
 ' Stand-in for WMI's SystemRestore class (System.Management), which Mono does not implement: only
 ' the members RestorePoint.vb calls. A restore point is recorded as a file in the folder named by
-' the RESTORE_POINTS_DIR setting; where that folder is missing, as with System Restore off, it fails.
+' the RESTORE_POINTS_DIR setting; where that folder is missing, as with System Restore off, the
+' method's ReturnValue is 1058 (service disabled), else 0.
 Imports System.IO
 
 Public Class ManagementPath
@@ -58,15 +59,16 @@ Public Class ManagementClass
 
     Public Function InvokeMethod(methodName As String, inParameters As ManagementBaseObject, options As Object) As ManagementBaseObject
         Dim folder = Environment.GetEnvironmentVariable("RESTORE_POINTS_DIR")
-        If String.IsNullOrEmpty(folder) OrElse Not Directory.Exists(folder) Then
-            Throw New InvalidOperationException("System Restore is turned off: no restore point folder " & folder)
-        End If
+        Dim outParameters As New ManagementBaseObject("ReturnValue")
+        outParameters("ReturnValue") = 1058UI
+        If String.IsNullOrEmpty(folder) OrElse Not Directory.Exists(folder) Then Return outParameters
         Dim number = Directory.GetFiles(folder).Length + 1
         File.WriteAllLines(Path.Combine(folder, number & ".txt"), New String() {
             "Description=" & inParameters("Description"),
             "RestorePointType=" & inParameters("RestorePointType"),
             "EventType=" & inParameters("EventType"),
             "CreationTime=" & DateTime.Now.ToString("s")})
-        Return Nothing
+        outParameters("ReturnValue") = 0UI
+        Return outParameters
     End Function
 End Class
