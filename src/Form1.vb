@@ -66,7 +66,7 @@ $AppsUsingContextMenus
             ' startup the command line
             powerShell = PowerShell.Create()
 
-            powerShell.AddScript("Set-ExecutionPolicy -ExecutionPolicy Unrestricted -Force")
+            powerShell.AddScript("Set-ExecutionPolicy -ExecutionPolicy Unrestricted -Scope Process -Force")
             powerShell.Invoke()
 
         Catch ex As Exception
@@ -103,6 +103,7 @@ $AppsUsingContextMenus
 
             Next
         End If
+        ps.Dispose()
 
         Label_loading.Visible = False
         Panel_loading.Visible = False
