@@ -166,7 +166,7 @@ $AppsUsingContextMenus
 
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Btn_restorepoint.Click
+    Private Sub Btn_restorepoint_Click(sender As Object, e As EventArgs) Handles Btn_restorepoint.Click
         Label_loading.Visible = True
         Panel_loading.Visible = True
         ' This call blocks, so the overlay stays up until it returns.
