@@ -93,9 +93,9 @@ $AppsUsingContextMenus
 
         ' Any error record discards all results, so the list stays empty even if some packages
         ' were found.
-        If ps.Streams.[Error].Count > 0 Then
-            For Each err As Object In ps.Streams.[Error]
-                MessageBox.Show((err.ToString()))
+        If ps.Streams.Error.Count > 0 Then
+            For Each err As Object In ps.Streams.Error
+                MessageBox.Show(err.ToString())
             Next
         Else
             For Each result In results
