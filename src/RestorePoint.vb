@@ -9,15 +9,15 @@ Module RestorePoint
             Dim path As New ManagementPath("\\.\ROOT\default:SystemRestore")
             Dim scope As New ManagementScope(path)
             Dim options As New ObjectGetOptions()
-            Dim processClass As New ManagementClass(scope, path, options)
+            Dim systemRestoreClass As New ManagementClass(scope, path, options)
 
             ' These parameter names must match the WMI CreateRestorePoint signature exactly.
-            Dim parameters As ManagementBaseObject = processClass.GetMethodParameters("CreateRestorePoint")
+            Dim parameters As ManagementBaseObject = systemRestoreClass.GetMethodParameters("CreateRestorePoint")
             parameters("Description") = description
             parameters("RestorePointType") = restorePointType
             parameters("EventType") = eventType
 
-            Dim result As ManagementBaseObject = processClass.InvokeMethod("CreateRestorePoint", parameters, Nothing)
+            Dim result As ManagementBaseObject = systemRestoreClass.InvokeMethod("CreateRestorePoint", parameters, Nothing)
             If CUInt(result("ReturnValue")) <> 0 Then Throw New Exception("ReturnValue " & result("ReturnValue"))
 
             MsgBox(Local_cur_RestorePointCreateSuccess)
